@@ -1,0 +1,6 @@
+''' <summary>
+''' Namespace and class name must match x:Class in StartPage.xaml.
+''' </summary>
+Class StartPage
+
+End Class
