@@ -27,8 +27,8 @@ Public Class ViewJenisLaundry
         ' StatusS is True for Tambah and False for Edit.
         StatusS = True
         Dim Display As New JenisLaundry
-        ' The list is not reloaded after the dialog closes.
         Display.ShowDialog()
+        Record()
     End Sub
 
     Private Sub EditBtn_Click(sender As Object, e As RoutedEventArgs) Handles EditBtn.Click
@@ -46,6 +46,7 @@ Public Class ViewJenisLaundry
             End With
             R = Nothing
             Display.ShowDialog()
+            Record()
 
         Catch ex As Exception
             MessageBox.Show("Anda Belum Memilih Data")
