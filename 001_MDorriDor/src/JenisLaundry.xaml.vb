@@ -1,5 +1,3 @@
-Imports System.Windows
-
 ''' <summary>
 ''' Adds a laundry type when StatusS is True (Tambah), else saves the name of the one in KodeJenisTxt (Edit).
 ''' </summary>
