@@ -62,18 +62,12 @@ Public Class SqlCeParameter
     Public Overrides Property SourceVersion As DataRowVersion
 End Class
 
-''' <summary>Fill and Update come from DbDataAdapter; the commands are SQL CE's own type.</summary>
+''' <summary>
+''' Fill and Update come from DbDataAdapter. The commands that save are SQL CE's own type, as the adapters hand
+''' them a SqlCeTransaction.
+''' </summary>
 Public Class SqlCeDataAdapter
     Inherits Common.DbDataAdapter
-
-    Public Shadows Property SelectCommand As SqlCeCommand
-        Get
-            Return MyBase.SelectCommand
-        End Get
-        Set(ByVal value As SqlCeCommand)
-            MyBase.SelectCommand = value
-        End Set
-    End Property
 
     Public Shadows Property InsertCommand As SqlCeCommand
         Get
