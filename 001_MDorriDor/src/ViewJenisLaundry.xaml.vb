@@ -65,8 +65,10 @@ Public Class ViewJenisLaundry
             Else
             End If
             R = Nothing
-        Catch ex As Exception
+        Catch ex As NullReferenceException
             MessageBox.Show("Anda belum memilih data")
+        Catch ex As Exception
+            MessageBox.Show("Error " & ex.Message)
         End Try
     End Sub
 
